@@ -8,6 +8,10 @@ Module Module1
     ''' </summary>
     Public dbsource As String = System.IO.Path.GetDirectoryName(Application.UserAppDataPath) & "\Data\StockPoll.sqlite"
     Public SourcePath As String = System.IO.Path.GetDirectoryName(Application.ExecutablePath) & "\Data\StockPoll.sqlite"
+    ''' <summary>
+    ''' The address that UpdateForm reads the newest released version from (appSettings in App.config).
+    ''' </summary>
+    Public UpdateAddress As String = System.Configuration.ConfigurationManager.AppSettings("UpdateAddress")
 
     Public CompartmentNames() As String = {"Air", "Water", "Soil", "Sediment", "Susp. sediment", "Biota", "Ext. air", "Ext. water", "Ext. sediment"}
     Public VersionDateID As Integer
@@ -217,8 +221,8 @@ Module Module1
         For i As Integer = 0 To NewStudy.SubstanceData.NumEmissionData - 1
             ' Time points with a half-life of zero or less are left out of both this table and the
             ' half-life table.
-            If NewStudy.T1_2(i) > 0 Then
-                FileString.Append(NewStudy.SubstanceData.data(i, 0).ToString & vbTab)
+            If NewStudy.GlobalDT50(i) > 0 Then
+                FileString.Append(NewStudy.SubstanceData.Emission(i, 0).ToString & vbTab)
 
                 For n = 1 To C
                     FileString.Append(SteadyState(i, n).ToString("0.000") & vbTab)
@@ -234,9 +238,9 @@ Module Module1
         FileString.Append("Persistency (a) ")
         FileString.AppendLine()
         For i As Integer = 0 To NewStudy.SubstanceData.NumEmissionData - 1
-            If NewStudy.T1_2(i) > 0 Then
-                FileString.Append(NewStudy.SubstanceData.data(i, 0).ToString & vbTab)
-                FileString.Append(NewStudy.T1_2(i).ToString("0.00") & vbTab)
+            If NewStudy.GlobalDT50(i) > 0 Then
+                FileString.Append(NewStudy.SubstanceData.Emission(i, 0).ToString & vbTab)
+                FileString.Append(NewStudy.GlobalDT50(i).ToString("0.00") & vbTab)
 
                 FileString.Append(NewStudy.GlobalDT50_noTransport(i).ToString("0.00"))
                 FileString.AppendLine()
@@ -256,7 +260,7 @@ Module Module1
         For i As Integer = 0 To C - 1
             ' AUC returns an array indexed by result column, and column 0 is time, so compartment
             ' i is read at i + 1.
-            FileString.Append(vbTab & AUC(Result_Mass, 0, NewStudy.EntriesResult, C)(i + 1).ToString("0.000"))
+            FileString.Append(vbTab & AUC(Result_Mass, 0, NewStudy.EntriesResult - 1, C)(i + 1).ToString("0.000"))
         Next
 
         FileString.AppendLine()
@@ -291,7 +295,7 @@ Module Module1
         FileString.AppendLine()
         For i = 0 To NewStudy.EntriesResult - 1
             For j = 0 To C
-                FileString.Append(Result_Mass(i, j).ToString(Format) & vbTab)
+                FileString.Append(Result_Concentration(i, j).ToString(Format) & vbTab)
             Next
             FileString.AppendLine()
         Next

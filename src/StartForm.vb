@@ -1,0 +1,3 @@
+Public Class StartForm
+
+End Class
