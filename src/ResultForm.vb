@@ -111,7 +111,7 @@ Public Class ResultForm
             TimePointNames(i) = NewStudy.SubstanceData.relEmission(i, 0).ToString
             If NewStudy(i) > 0 Then
                 TimePointComboBox.Items.Add(NewStudy.SubstanceData.relEmission(i, 0).ToString)
-                TimePointNames(i) = TimePointComboBox.Items(i).ToString
+                TimePointNames(i) = TimePointComboBox.Items(TimePointComboBox.Items.Count - 1).ToString
             End If
         Next
 
@@ -215,11 +215,11 @@ Public Class ResultForm
 
             For i = 0 To NewStudy.SubstanceData.NumEmissionData - 1
                 If NewStudy(i) > 0 Then
-                    .Rows.Add()
-                    .Item(0, i).Value = NewStudy.SubstanceData(i, 0).ToString
+                    Dim row As Integer = .Rows.Add()
+                    .Item(0, row).Value = NewStudy.SubstanceData(i, 0).ToString
 
                     For j As Integer = 1 To 6
-                        .Item(j, i).Value = SteadyState(i, j).ToString("0.000")
+                        .Item(j, row).Value = SteadyState(i, j).ToString("0.000")
                     Next
 
                 End If

@@ -26,6 +26,17 @@ Public Class ResultFormTests
     End Sub
 
     <Fact>
+    Public Sub RowsWithoutEmissionAreLeftOutOfTheTimePointsAndTable()
+        OpenWithEmissions(New Double() {0, 0, 0, 0, 0, 0, 0}, TwoRows(1)).CalButton.PerformClick()
+        Dim result As ResultForm = Forms.ResultForm
+
+        Assert.Equal({"2"}, result.TimePointComboBox.Items.Cast(Of String))
+        Assert.Equal(1, result.MackayIIIDataGridView.RowCount)
+        Assert.Equal("2", result.MackayIIIDataGridView.Item(0, 0).Value)
+        Assert.Equal(SteadyState(1, 3), result.ResultPieChart.Series(0).Points(2).YValues(0))
+    End Sub
+
+    <Fact>
     Public Sub RelativeViewsPlotSharesUpTo100()
         Dim result As ResultForm = Calculate()
         result.OutputComboBox.SelectedIndex = 1
@@ -37,6 +48,15 @@ Public Class ResultFormTests
             Dim last As Integer = chart.Series(0).Points.Count - 1
             Assert.Equal(100, chart.Series.Sum(Function(s) s.Points(last).YValues(0)), 6)
         Next
+    End Sub
+
+    <Fact>
+    Public Sub CopyOnTheReportTabPutsTheReportOnTheClipboard()
+        Dim result As ResultForm = Calculate()
+        result.ResultTabControl.SelectedIndex = 4
+        result.KopierenToolStripButton.PerformClick()
+
+        Assert.Equal(result.ReportRichTextBox.Text, Clipboard.GetText())
     End Sub
 
     <Fact>
