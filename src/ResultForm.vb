@@ -614,7 +614,7 @@ Public Class ResultForm
                 SelectedIndex = .SelectedIndex
                 For i As Integer = 0 To .Items.Count - 1
                     .SelectedIndex = i
-                    filepath = dialog.SelectedPath + "\" + ReplaceSpaces(FilenameText & TabPage4.Text) + "_" + .SelectedItem + ".jpeg"
+                    filepath = System.IO.Path.Combine(dialog.SelectedPath, ReplaceSpaces(FilenameText & TabPage4.Text) + "_" + .SelectedItem + ".jpeg")
                     Using stream = New System.IO.MemoryStream()
                         EmissionChart.SaveImage(stream, DataVisualization.Charting.ChartImageFormat.Jpeg)
                         Using bm As New System.Drawing.Bitmap(stream)
@@ -630,7 +630,7 @@ Public Class ResultForm
 
                 For i As Integer = 0 To .Items.Count - 1
                     .SelectedIndex = i
-                    filepath = dialog.SelectedPath + "\" + ReplaceSpaces(FilenameText & TabPage1.Text) + "_" + .SelectedItem + ".jpeg"
+                    filepath = System.IO.Path.Combine(dialog.SelectedPath, ReplaceSpaces(FilenameText & TabPage1.Text) + "_" + .SelectedItem + ".jpeg")
                     Using stream = New System.IO.MemoryStream()
                         ResultPieChart.SaveImage(stream, DataVisualization.Charting.ChartImageFormat.Jpeg)
 
@@ -650,7 +650,7 @@ Public Class ResultForm
                 ResultComboBox.SelectedIndex = i
                 For j As Integer = 0 To OutputComboBox.Items.Count - 1
                     OutputComboBox.SelectedIndex = j
-                    filepath = dialog.SelectedPath + "\" + ReplaceSpaces(FilenameText & TabPage2.Text) + "_" + ResultComboBox.SelectedItem + "_" + OutputComboBox.SelectedItem + ".jpeg"
+                    filepath = System.IO.Path.Combine(dialog.SelectedPath, ReplaceSpaces(FilenameText & TabPage2.Text) + "_" + ResultComboBox.SelectedItem + "_" + OutputComboBox.SelectedItem + ".jpeg")
                     Using stream = New System.IO.MemoryStream()
                         ResultChart.SaveImage(stream, DataVisualization.Charting.ChartImageFormat.Jpeg)
 
@@ -673,7 +673,7 @@ Public Class ResultForm
                 LossComboBox.SelectedIndex = i
                 For j As Integer = 0 To DegComboBox.Items.Count - 1
                     DegComboBox.SelectedIndex = j
-                    filepath = dialog.SelectedPath + "\" + ReplaceSpaces(FilenameText & TabPage5.Text) + "_" + LossComboBox.SelectedItem + "_" + DegComboBox.SelectedItem + ".jpeg"
+                    filepath = System.IO.Path.Combine(dialog.SelectedPath, ReplaceSpaces(FilenameText & TabPage5.Text) + "_" + LossComboBox.SelectedItem + "_" + DegComboBox.SelectedItem + ".jpeg")
                     Using stream = New System.IO.MemoryStream()
                         DegChart.SaveImage(stream, DataVisualization.Charting.ChartImageFormat.Jpeg)
 
@@ -686,7 +686,7 @@ Public Class ResultForm
             DegComboBox.SelectedIndex = SelectedIndex
             LossComboBox.SelectedIndex = SelectedIndex2
 
-            filepath = dialog.SelectedPath + "\" + ReplaceSpaces(FilenameText) & "Report.txt"
+            filepath = System.IO.Path.Combine(dialog.SelectedPath, ReplaceSpaces(FilenameText) & "Report.txt")
             ReportRichTextBox.SaveFile(filepath, RichTextBoxStreamType.PlainText)
             RememberMyLastPath = dialog.SelectedPath
         End If
@@ -781,9 +781,8 @@ Public Class ResultForm
                 e.HasMorePages = True
             End If
         Else
-            ' The chart branch prints a single page. The image passes through the clipboard, which
-            ' replaces whatever the user had copied, and is drawn at the page origin at its own
-            ' size.
+            ' The chart branch prints a single page. The chart's image is drawn at the page origin
+            ' at its own size.
             Dim img As Bitmap
             Using stream = New System.IO.MemoryStream()
                 Select Case ResultTabControl.SelectedIndex
@@ -798,11 +797,9 @@ Public Class ResultForm
                 End Select
 
                 Using bm As New System.Drawing.Bitmap(stream)
-                    System.Windows.Forms.Clipboard.SetImage(bm)
+                    img = New System.Drawing.Bitmap(bm)
                 End Using
             End Using
-
-            img = System.Windows.Forms.Clipboard.GetDataObject().GetData("Bitmap", True)
 
             e.Graphics.DrawImage(img, 0, 0)
             img.Dispose()

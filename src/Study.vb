@@ -690,8 +690,8 @@ Public Class Study
         ReDim Reaction1(NumberOfEquations, CompartmentCountMax)
         For i1 = 0 To SubstVal.NumEmissionData - 1
             For i7 = 1 To 6
-                ' Converts to moles in place, so a second call divides again.
-                SubstVal(i1, i7) = SubstVal(i1, i7) / (SubstVal.MolarMass / 1000)
+                ' Converts to moles per hour in place, so a second call divides again.
+                SubstVal(i1, i7) = SubstVal(i1, i7) / 24 / 365 / (SubstVal.MolarMass / 1000)
             Next
         Next
         For Step_ = 1 To NumberOfEquations Step TimeFactor

@@ -61,6 +61,9 @@ Public Class CalculateTests
         For m As Integer = 7 To 9
             Assert.True(Result_Mass(NewStudy.EntriesResult - 1, m) > 0)
         Next
+        ' Emitted in kg: the trapezoid over the two rows' yearly emissions.
+        Dim emitted As Double = Enumerable.Range(1, 6).Sum(Function(m) 0.5 * (TwoRows(1)(0) - TwoRows(0)(0)) * (TwoRows(0)(m) + TwoRows(1)(m)))
+        Assert.True(Enumerable.Range(1, 9).Sum(Function(m) Result_Mass(NewStudy.EntriesResult - 1, m)) < emitted)
     End Sub
 
 End Class
