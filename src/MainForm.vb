@@ -228,12 +228,12 @@ Public Class MainForm
             dbcmd = New SQLiteCommand(strSQL, dbcon)
             MyAdapter.SelectCommand = dbcmd
             MyAdapter.Fill(tmpDataTable)
+        Catch ex As Exception
+            MsgBox(ex.ToString)
+        Finally
             dbcmd.Dispose()
             dbcon.Close()
             dbcon.Dispose()
-
-        Catch ex As Exception
-            MsgBox(ex.ToString)
         End Try
 
         'Fill the arry in right order
@@ -274,11 +274,12 @@ Public Class MainForm
             dbcmd = New SQLiteCommand(dataString, dbcon)
             MyAdapter.SelectCommand = dbcmd
             MyAdapter.Fill(tmpDataTable)
+        Catch ex As Exception
+            MsgBox(ex.ToString)
+        Finally
             dbcmd.Dispose()
             dbcon.Close()
             dbcon.Dispose()
-        Catch ex As Exception
-            MsgBox(ex.ToString)
         End Try
 
         Counter = 0
@@ -314,11 +315,12 @@ Public Class MainForm
             dbcmd = New SQLiteCommand(dataString, dbcon)
             MyAdapter.SelectCommand = dbcmd
             MyAdapter.Fill(tmpDataTable)
+        Catch ex As Exception
+            MsgBox(ex.ToString)
+        Finally
             dbcmd.Dispose()
             dbcon.Close()
             dbcon.Dispose()
-        Catch ex As Exception
-            MsgBox(ex.ToString)
         End Try
 
         With SubstanceComboBox
@@ -341,11 +343,12 @@ Public Class MainForm
             dbcmd = New SQLiteCommand(dataString, dbcon)
             MyAdapter.SelectCommand = dbcmd
             MyAdapter.Fill(tmpDataTable)
+        Catch ex As Exception
+            MsgBox(ex.ToString)
+        Finally
             dbcmd.Dispose()
             dbcon.Close()
             dbcon.Dispose()
-        Catch ex As Exception
-            MsgBox(ex.ToString)
         End Try
 
         NumSubParam = 0
@@ -381,11 +384,12 @@ Public Class MainForm
             dbcmd = New SQLiteCommand("SELECT ParamName, Property, Unit, """ & Location.Replace("""", """""") & """ FROM Environment", dbcon)
             MyAdapter.SelectCommand = dbcmd
             MyAdapter.Fill(tmpDataTable)
+        Catch ex As Exception
+            MsgBox(ex.ToString)
+        Finally
             dbcmd.Dispose()
             dbcon.Close()
             dbcon.Dispose()
-        Catch ex As Exception
-            MsgBox(ex.ToString)
         End Try
 
         ' The counter and the grid are reset so that choosing another location replaces the rows
@@ -479,26 +483,26 @@ Public Class MainForm
             MyAdapter = New SQLiteDataAdapter
             tmpDataTable.Clear()
             dbcon.Open()
-            ' Relies on combo item k being the Substances row with rowid k+1. That holds only when
-            ' rowids run from 1 without gaps and the unsorted name query returns rows in rowid
-            ' order.
+            ' The row is found by the name of the chosen combo item.
             dbcmd = New SQLiteCommand("SELECT Molar_mass, LogKow, LogKaw, Henry, KOC, BCF, DT50_air , DT50_water , DT50_soil , DT50_sed , DT50_susp , DT50_biota FROM Substances " &
-                                      "WHERE " & "rowid = " & (SubstanceComboBox.SelectedIndex + 1).ToString, dbcon)
+                                      "WHERE " & "Name = @Name", dbcon)
+            dbcmd.Parameters.AddWithValue("@Name", Substance)
 
             MyAdapter.SelectCommand = dbcmd
             MyAdapter.Fill(tmpDataTable)
+        Catch ex As Exception
+            MsgBox(ex.ToString)
+        Finally
             dbcmd.Dispose()
             dbcon.Close()
             dbcon.Dispose()
-        Catch ex As Exception
-            MsgBox(ex.ToString)
         End Try
 
         With SubDataGridView
             For i As Integer = 0 To .RowCount - 1
                 ' Grid row i takes column i of the SELECT above, so the row order of
                 ' Substance_Properties must match that column order (Molar_mass first, DT50_biota
-                ' last), and the grid may hold at most 12 rows. With no matching rowid the table
+                ' last), and the grid may hold at most 12 rows. With no matching name the table
                 ' is empty and Rows(0) throws.
                 .Item(2, i).Value = tmpDataTable.Rows(0)(i)
             Next
@@ -647,25 +651,25 @@ Public Class MainForm
         If txtDatei.ShowDialog(Me) = System.Windows.Forms.DialogResult.OK Then
             dateiname = txtDatei.FileName
             Dim filestream As New FileStream(dateiname, FileMode.Open)
-            Dim streamreader As New StreamReader(filestream)
-            Dim Zeile As String
-            Dim pos As Integer = -1
-            While Not streamreader.Peek = -1   'Loop bis Ende der Textdatei
-                Zeile = streamreader.ReadLine        'READ Zeile
-                pos += 1                            'Erhöht Position um 1
-                ' Each line needs a tab between time and value. With no tab, the length passed to
-                ' Mid is negative and it throws. At most 1001 lines fit.
-                time(pos) = zahl(Trim(Mid(Zeile, 1, InStr(1, Zeile, vbTab) - 1)))
-                ' Keeps up to 1000 characters after the first tab as the value text.
-                Zeile = Mid(Zeile, InStr(1, Zeile, vbTab) + 1, 1000)
-                values(pos) = zahl(Zeile)
-            End While                                                       'Schleifenende
-            NumValues = pos + 1
-            ' Clears times left over from a longer earlier file; values is not cleared.
-            For i = NumValues To 1000
-                time(i) = 0
-            Next
-            streamreader.Close()
+            Using streamreader As New StreamReader(filestream)
+                Dim Zeile As String
+                Dim pos As Integer = -1
+                While Not streamreader.Peek = -1   'Loop bis Ende der Textdatei
+                    Zeile = streamreader.ReadLine        'READ Zeile
+                    pos += 1                            'Erhöht Position um 1
+                    ' Each line needs a tab between time and value. With no tab, the length passed to
+                    ' Mid is negative and it throws. At most 1001 lines fit.
+                    time(pos) = zahl(Trim(Mid(Zeile, 1, InStr(1, Zeile, vbTab) - 1)))
+                    ' Keeps up to 1000 characters after the first tab as the value text.
+                    Zeile = Mid(Zeile, InStr(1, Zeile, vbTab) + 1, 1000)
+                    values(pos) = zahl(Zeile)
+                End While                                                       'Schleifenende
+                NumValues = pos + 1
+                ' Clears times left over from a longer earlier file; values is not cleared.
+                For i = NumValues To 1000
+                    time(i) = 0
+                Next
+            End Using
             MsgBox(dateiname + " was read.")
             Return True
         Else : Return False
@@ -728,10 +732,8 @@ Public Class MainForm
                     Dim text As String = Clipboard.GetText(TextDataFormat.Text)
 
                     ' Position selected cell
-                    Dim columnIndex As Integer = grid.SelectedCells.Item(0).ColumnIndex
-                    ' The start position comes from SelectedCells(0), not topLeftCell. topLeftCell
-                    ' is only where the current cell returns after each field.
-                    Dim rowIndex As Integer = grid.SelectedCells.Item(0).RowIndex
+                    Dim columnIndex As Integer = topLeftCell.ColumnIndex
+                    Dim rowIndex As Integer = topLeftCell.RowIndex
 
                     ' Prepare
                     Dim columnCount As Integer = grid.Columns.Count

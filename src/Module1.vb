@@ -72,9 +72,9 @@ Module Module1
 
                 For k = 0 To .ColumnCount - 1
                     If .Columns(k).Visible Then
-                        ' An empty cell adds nothing, not even a tab, so the values after it in
-                        ' that row move one column to the left.
+                        ' An empty cell adds just its tab, so the later values keep their columns.
                         If .Item(k, j).Value Is Nothing Then 'Empty Cell
+                            result &= vbTab
                         Else
                             result &= .Item(k, j).Value.ToString + vbTab
                         End If

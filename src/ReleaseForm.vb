@@ -17,11 +17,13 @@ Public Class ReleaseForm
         ContactRichTextBox.SelectAll()
         ContactRichTextBox.SelectionColor = Color.FromArgb(57, 142, 196)
         ContactRichTextBox.DeselectAll()
-        ContactRichTextBox.Text += "Example Research Centre" + vbNewLine
-        ContactRichTextBox.Text += "Example Street 1" + vbNewLine
-        ContactRichTextBox.Text += "12345 Example City, Germany" + vbNewLine
-        ContactRichTextBox.Text += "Phone +49 0000 000-000" + vbNewLine
-        ContactRichTextBox.Text += "jane.doe@research.example"
+        ContactRichTextBox.Select(ContactRichTextBox.TextLength, 0)
+        ContactRichTextBox.SelectionColor = ContactRichTextBox.ForeColor
+        ContactRichTextBox.AppendText("Example Research Centre" + vbNewLine)
+        ContactRichTextBox.AppendText("Example Street 1" + vbNewLine)
+        ContactRichTextBox.AppendText("12345 Example City, Germany" + vbNewLine)
+        ContactRichTextBox.AppendText("Phone +49 0000 000-000" + vbNewLine)
+        ContactRichTextBox.AppendText("jane.doe@research.example")
 
         ReleaseRichTextBox.BackColor = Color.White
 
@@ -39,12 +41,13 @@ Public Class ReleaseForm
             dbcmd = New SQLite.SQLiteCommand("SELECT Date, Version, Note FROM Version", dbConnection)
             dbDatadapter.SelectCommand = dbcmd
             dbDatadapter.Fill(DT)
-            dbcmd.Dispose()
-            dbConnection.Close()
-            dbConnection.Dispose()
         Catch ex As Exception
             ' After a failure DT stays empty, so the loop below adds nothing.
             MsgBox(ex.ToString)
+        Finally
+            dbcmd.Dispose()
+            dbConnection.Close()
+            dbConnection.Dispose()
         End Try
 
         ' Row is declared As Object, so the Item calls and concatenation are late bound.

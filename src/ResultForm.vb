@@ -487,7 +487,7 @@ Public Class ResultForm
 
         Dim saveFileDialog1 As New System.Windows.Forms.SaveFileDialog
         Dim FilenameText As String = ""
-        FilenameText = MainForm.LocationComboBox.SelectedItem + "_" + Date.Today.ToString("yyyyMMdd") + "_" + MainForm.SubstanceComboBox.SelectedText
+        FilenameText = MainForm.LocationComboBox.SelectedItem + "_" + Date.Today.ToString("yyyyMMdd") + "_" + MainForm.SubstanceComboBox.SelectedItem
         ' Tab indices follow the order in which the tabs are added to ResultTabControl in the
         ' designer: 0 emission, 1 steady state pie, 2 result chart, 3 disappearance chart, 4
         ' report. The save, print and copy handlers use the same numbers, so reordering the tabs
@@ -774,6 +774,7 @@ Public Class ResultForm
                 iOffset += 1
                 iYPos += iHeight
             Loop
+            brPrintBrush.Dispose()
 
             ' Setting HasMorePages makes the print document call PrintPage again for the next
             ' page, starting at the current iOffset.

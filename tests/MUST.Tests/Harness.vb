@@ -9,11 +9,11 @@ Module Harness
         End Get
     End Property
 
-    ''' <summary>Shows a new MainForm on the model database in the test's output folder.</summary>
-    Friend Function OpenMainForm() As MainForm
+    ''' <summary>Shows a new MainForm on the given database, or the model database in the test's output folder.</summary>
+    Friend Function OpenMainForm(Optional database As String = Nothing) As MainForm
         Forms.ResultForm = Nothing
         Forms.MainForm = Nothing
-        SourcePath = IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Data", "StockPoll.sqlite")
+        SourcePath = If(database, IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Data", "StockPoll.sqlite"))
         Forms.MainForm.Show()
         Return Forms.MainForm
     End Function
