@@ -114,10 +114,9 @@ Public Class Study
     ''' </summary>
     Public Function SludgeFraction() As Double
         Dim Result As Double = 0
-        Dim F_logK, F_logH, Ksupssed10, Ksupssed11, Ksupssed00, Ksupssed01 As Double
-        Dim Ksupssed00_next, Ksupssed10_next As Double
+        Dim F_logK, F_logH, Sludge10, Sludge11, Sludge00, Sludge01 As Double
+        Dim Sludge00_next, Sludge10_next As Double
         With SubstVal
-            ' DetermineKSUPSSED - Routine (Distribution Coefficient for SUSPENDED Matter in Sed. Layer)
             F_logH = Math.Min(Math.Max(Math.Log10(.Henry), -4), 4)
             ' Henry is clamped to 1E-4..1E4 and KOC to 1..1E7, which keeps the table indices to
             ' rows 0 to 8 and columns 0 to 7. A Henry of 0 gives −Infinity and clamps to −4.
@@ -126,25 +125,25 @@ Public Class Study
         ' Bilinear interpolation in SPT, with rows by log Henry + 4 and columns by log KOC. Int
         ' rounds down, so log Henry −1.3 uses rows 2 and 3 with weight 0.7 on row 3, and log KOC
         ' 2.4 uses columns 2 and 3 with weight 0.4 on column 3.
-        Ksupssed00 = SubstVal.SPT(CInt(Int(F_logH)) + 4, CInt(Int(F_logK)))
+        Sludge00 = SubstVal.SPT(CInt(Int(F_logH)) + 4, CInt(Int(F_logK)))
         ' At the upper clamps there is no next column or row, so the edge value is used as is.
         If F_logK = 7 Then
-            Ksupssed01 = Ksupssed00
+            Sludge01 = Sludge00
         Else
-            Ksupssed00_next = SubstVal.SPT(CInt(Int(F_logH)) + 4, CInt(Int(F_logK)) + 1)
-            Ksupssed01 = Ksupssed00 + (Ksupssed00_next - Ksupssed00) * (F_logK - Int(F_logK))
+            Sludge00_next = SubstVal.SPT(CInt(Int(F_logH)) + 4, CInt(Int(F_logK)) + 1)
+            Sludge01 = Sludge00 + (Sludge00_next - Sludge00) * (F_logK - Int(F_logK))
         End If
         If F_logH = 4 Then
-            Result = Ksupssed01
+            Result = Sludge01
         Else
-            Ksupssed10 = SubstVal.SPT(CInt(Int(F_logH)) + 5, CInt(Int(F_logK)))
+            Sludge10 = SubstVal.SPT(CInt(Int(F_logH)) + 5, CInt(Int(F_logK)))
             If F_logK = 7 Then
-                Ksupssed11 = Ksupssed10
+                Sludge11 = Sludge10
             Else
-                Ksupssed10_next = SubstVal.SPT(CInt(Int(F_logH)) + 5, CInt(Int(F_logK)) + 1)
-                Ksupssed11 = Ksupssed10 + (Ksupssed10_next - Ksupssed10) * (F_logK - Int(F_logK))
+                Sludge10_next = SubstVal.SPT(CInt(Int(F_logH)) + 5, CInt(Int(F_logK)) + 1)
+                Sludge11 = Sludge10 + (Sludge10_next - Sludge10) * (F_logK - Int(F_logK))
             End If
-            Result = Ksupssed01 + (Ksupssed11 - Ksupssed01) * (F_logH - Int(F_logH))
+            Result = Sludge01 + (Sludge11 - Sludge01) * (F_logH - Int(F_logH))
         End If
         Return Result
     End Function
@@ -155,41 +154,41 @@ Public Class Study
     ''' The emission table on SubstVal is modified in place.
     ''' </summary>
     Public Sub CalculateDistribution()
-        Dim Reaction(6, 6) As Double
+        Dim LinkCompartments(6, 6) As Double
         Dim DeltaZ(2) As Double
         Dim DeltaZ_Vi_fi(2, 6) As Double
-        Dim Global_Dt50_with_Source As Double
+        Dim GlobalLossRate As Double
         Dim RT(3) As Double
-        Dim Reaction2(6, 6) As Double
-        Dim Reaction4(6, 7) As Double
-        Dim Reaction3(6, 6) As Double
-        Dim a As Double
+        Dim TransferCoefficients(6, 6) As Double
+        Dim Matrix(6, 7) As Double
+        Dim UnsolvedMatrix(6, 6) As Double
+        Dim TotalLoss As Double
         Dim Delta_P_mal_fi(6) As Double
-        Dim Uptake As Double
+        Dim DegradationLoss As Double
         Dim k_a(6) As Double
         Dim D(6) As Double
 
-        Dim j, m, kek, rc, ff As Integer
+        Dim j, m, k, rc, ff As Integer
         Dim Comp_from, Comp_to As Byte
-        Dim Test As Double
+        Dim Resistance As Double
         Dim Step_ As Integer
-        Dim NumberOfEquations As Integer
-        Dim Sum_SO As Double
+        Dim NumberOfSteps As Integer
+        Dim TransferOut As Double
         Dim TimeFactor As Double
-        Dim Reaction1(,) As Double
+        Dim HourlyEmission(,) As Double
         Dim Sludge As Double
         Dim Back_up_PC(), Back_up_PC_loss(), Back_up_PC_loss_sum(), Back_up_PC_degr(), Back_up_PC_degr_sum(), Back_up_PC_transport(), Back_up_PC_transport_sum() As Double
 
-        Reaction(1, 1) = 1 : Reaction(1, 2) = 2
-        Reaction(2, 1) = 1 : Reaction(2, 2) = 3
-        Reaction(3, 1) = 2 : Reaction(3, 2) = 4
-        Reaction(4, 1) = 2 : Reaction(4, 2) = 5
-        Reaction(5, 1) = 2 : Reaction(5, 2) = 6
-        Reaction2(1, 1) = 10 : Reaction2(1, 2) = 0.05
-        Reaction2(2, 1) = 2 : Reaction2(2, 2) = 0.01
-        Reaction2(3, 1) = 1 * 10 ^ -3 : Reaction2(3, 2) = 1 * 10 ^ -4
-        Reaction2(4, 1) = 1 * 10 ^ -3 : Reaction2(4, 2) = 1 * 10 ^ -4
-        Reaction2(5, 1) = 1 * 10 ^ -3 : Reaction2(5, 2) = 1 * 10 ^ -4
+        LinkCompartments(1, 1) = 1 : LinkCompartments(1, 2) = 2
+        LinkCompartments(2, 1) = 1 : LinkCompartments(2, 2) = 3
+        LinkCompartments(3, 1) = 2 : LinkCompartments(3, 2) = 4
+        LinkCompartments(4, 1) = 2 : LinkCompartments(4, 2) = 5
+        LinkCompartments(5, 1) = 2 : LinkCompartments(5, 2) = 6
+        TransferCoefficients(1, 1) = 10 : TransferCoefficients(1, 2) = 0.05
+        TransferCoefficients(2, 1) = 2 : TransferCoefficients(2, 2) = 0.01
+        TransferCoefficients(3, 1) = 1 * 10 ^ -3 : TransferCoefficients(3, 2) = 1 * 10 ^ -4
+        TransferCoefficients(4, 1) = 1 * 10 ^ -3 : TransferCoefficients(4, 2) = 1 * 10 ^ -4
+        TransferCoefficients(5, 1) = 1 * 10 ^ -3 : TransferCoefficients(5, 2) = 1 * 10 ^ -4
         '-----------------------------------------------------------------------
         For j = 1 To 6
             k_a(j) = 0
@@ -206,15 +205,14 @@ Public Class Study
         '-----------------------------------------------------------------------
         '--- Calculation of global distribution looking at plateau concentration
 
-        Dim MatrixDiagonal(6), K1(6), K2(6), COMPARTMENT_K_degr(6), Transport(6), Test2(6), Q_0(6), Q_nojob(6) As Double
+        Dim MatrixDiagonal(6), K1(6), K2(6), CompartmentDT50(6), Transport(6), DegradationRate(6), Q_0(6), Concentration(6) As Double
 
         Dim R As Double = 8.314
         Dim u_weight As Double = 1.0
-        Dim Sum_nojober As Double = 0.0
-        Dim Full_Transport As Double = 0.0
+        Dim EmissionShareSum As Double = 0.0
 
         With SubstVal
-            COMPARTMENT_K_degr = New Double() {0, .DT50air,
+            CompartmentDT50 = New Double() {0, .DT50air,
                 .DT50water, .DT50soil, .DT50sed, .DT50supssed, .DT50bioata}
             ' −99 marks a missing value. Kow and Kaw must be set before Henry, KOC and BCF are
             ' derived from them. Example: LogKow 3 gives Kow 1000, KOC 411 and BCF 48.
@@ -247,8 +245,8 @@ Public Class Study
         V(5) = V(2) * EnvVal.SuspFraction / 1000000
         V(6) = V(2) * EnvVal.BiotaFraction / 1000000
 
-        ' D(n) is the exchange area of link n in Reaction: air–water, air–soil, water–sediment,
-        ' water–suspended matter, water–biota.
+        ' D(n) is the exchange area of link n in LinkCompartments: air–water, air–soil,
+        ' water–sediment, water–suspended matter, water–biota.
         D(1) = EnvVal.Area * 1000000 * EnvVal.WaterFraction / 100
         D(2) = EnvVal.Area * 1000000 * (100 - EnvVal.WaterFraction) / 100
         D(3) = EnvVal.Area * 1000000 * EnvVal.WaterFraction / 100
@@ -259,10 +257,10 @@ Public Class Study
         '--- Process steady state value
         TimeFactor = 1
         ' One step per hour: ObsTime in years × 8,760.
-        NumberOfEquations = CInt(SubstVal.ObsTime * 24 * 365)
-        Dim TheCount As Integer = 0
-        Dim Numbercolumn As Integer = 0
-        ReDim Reaction1(NumberOfEquations, 6)
+        NumberOfSteps = CInt(SubstVal.ObsTime * 24 * 365)
+        Dim ResultRow As Integer = 0
+        Dim EmissionRow As Integer = 0
+        ReDim HourlyEmission(NumberOfSteps, 6)
 
         For ff = 0 To SubstVal.NumEmissionData - 1
             For m = 1 To 6
@@ -273,12 +271,12 @@ Public Class Study
             Next
         Next
         ' Column 0 holds the year of each emission row and must ascend; the row pointer moves at
-        ' most one row per step. Row 0 of Reaction1 is never filled, so the time loop sees no
+        ' most one row per step. Row 0 of HourlyEmission is never filled, so the time loop sees no
         ' emission at step 0.
-        For Step_ = 1 To NumberOfEquations Step TimeFactor
-            If Step_ / 24 / 365 > SubstVal(Numbercolumn + 1, 0) Then Numbercolumn = Numbercolumn + 1
+        For Step_ = 1 To NumberOfSteps Step TimeFactor
+            If Step_ / 24 / 365 > SubstVal(EmissionRow + 1, 0) Then EmissionRow = EmissionRow + 1
             For m = 1 To 6
-                Reaction1(Step_, m) = LINT(New Double(1) {SubstVal(Numbercolumn, 0), SubstVal(Numbercolumn + 1, 0)}, New Double(1) {SubstVal(Numbercolumn, m), SubstVal(Numbercolumn + 1, m)}, Step_ / 24 / 365)
+                HourlyEmission(Step_, m) = LINT(New Double(1) {SubstVal(EmissionRow, 0), SubstVal(EmissionRow + 1, 0)}, New Double(1) {SubstVal(EmissionRow, m), SubstVal(EmissionRow + 1, m)}, Step_ / 24 / 365)
             Next
         Next
         Dim EmissionSumint(SubstVal.NumEmissionData - 1) As Double
@@ -303,41 +301,37 @@ Public Class Study
         ' SludgeFraction reads Henry and KOC, so it must run after the −99 defaults are filled.
         Sludge = SludgeFraction()
         If SubstVal.UseSPT = True Then
-            For kek = 1 To NumberOfEquations
+            For k = 1 To NumberOfSteps
                 ' Moves ConnectionFraction% × Sludge% of the water emission to soil: 80 and 50
                 ' give 40%. The soil line must come first, since it reads the water value before
                 ' it is reduced. The same shift is applied to the hourly series, the shares and
                 ' the table so they stay consistent.
-                Reaction1(kek, 3) = Reaction1(kek, 3) + Reaction1(kek, 2) * EnvVal.ConnectionFraction / 100 * Sludge / 100
-                Reaction1(kek, 2) = Reaction1(kek, 2) - Reaction1(kek, 2) * EnvVal.ConnectionFraction / 100 * Sludge / 100
+                HourlyEmission(k, 3) = HourlyEmission(k, 3) + HourlyEmission(k, 2) * EnvVal.ConnectionFraction / 100 * Sludge / 100
+                HourlyEmission(k, 2) = HourlyEmission(k, 2) - HourlyEmission(k, 2) * EnvVal.ConnectionFraction / 100 * Sludge / 100
             Next
-            For kek = 0 To SubstVal.NumEmissionData - 1
-                SubstVal.relEmission(kek, 3) = SubstVal.relEmission(kek, 3) + SubstVal.relEmission(kek, 2) * EnvVal.ConnectionFraction / 100 * Sludge / 100
-                SubstVal.relEmission(kek, 2) = SubstVal.relEmission(kek, 2) - SubstVal.relEmission(kek, 2) * EnvVal.ConnectionFraction / 100 * Sludge / 100
+            For k = 0 To SubstVal.NumEmissionData - 1
+                SubstVal.relEmission(k, 3) = SubstVal.relEmission(k, 3) + SubstVal.relEmission(k, 2) * EnvVal.ConnectionFraction / 100 * Sludge / 100
+                SubstVal.relEmission(k, 2) = SubstVal.relEmission(k, 2) - SubstVal.relEmission(k, 2) * EnvVal.ConnectionFraction / 100 * Sludge / 100
 
-                SubstVal(kek, 3) = SubstVal(kek, 3) + SubstVal(kek, 2) * EnvVal.ConnectionFraction / 100 * Sludge / 100
-                SubstVal(kek, 2) = SubstVal(kek, 2) - SubstVal(kek, 2) * EnvVal.ConnectionFraction / 100 * Sludge / 100
+                SubstVal(k, 3) = SubstVal(k, 3) + SubstVal(k, 2) * EnvVal.ConnectionFraction / 100 * Sludge / 100
+                SubstVal(k, 2) = SubstVal(k, 2) - SubstVal(k, 2) * EnvVal.ConnectionFraction / 100 * Sludge / 100
             Next
         End If
         For Step_ = 1 To 5 '---substance- transfer- coefficients 1/Time
-            Comp_from = CByte(Reaction(Step_, 1)) : Comp_to = CByte(Reaction(Step_, 2))
+            Comp_from = CByte(LinkCompartments(Step_, 1)) : Comp_to = CByte(LinkCompartments(Step_, 2))
             ' This adds two resistances in series, one on each side of the interface. Example:
-            ' k1·Z_from = k2·Z_to = 4 gives Test = 0.5 and a transfer of 2·D.
-            Test = 1 / (Reaction2(Step_, 1) * Z(Comp_from)) + 1 / (Reaction2(Step_, 2) * Z(Comp_to))
-            Transport(Step_) = D(Step_) / Test
+            ' k1·Z_from = k2·Z_to = 4 gives Resistance = 0.5 and a transfer of 2·D.
+            Resistance = 1 / (TransferCoefficients(Step_, 1) * Z(Comp_from)) + 1 / (TransferCoefficients(Step_, 2) * Z(Comp_to))
+            Transport(Step_) = D(Step_) / Resistance
         Next
         Transport(6) = 0
         '--- Degradaion
         For Step_ = 1 To 6
-            If COMPARTMENT_K_degr(Step_) <> 0 Then
-                Test2(Step_) = (Math.Log(2)) / (COMPARTMENT_K_degr(Step_)) / 24
+            If CompartmentDT50(Step_) <> 0 Then
+                DegradationRate(Step_) = (Math.Log(2)) / (CompartmentDT50(Step_)) / 24
             Else
-                Test2(Step_) = 0
+                DegradationRate(Step_) = 0
             End If
-        Next
-        Full_Transport = 0
-        For Step_ = 1 To 6
-            Full_Transport += Test2(Step_) + k_a(Step_)
         Next
         For Step_ = 1 To 6
             Q_0(Step_) = 0
@@ -347,96 +341,96 @@ Public Class Study
         For Step_ = 1 To 6
             MatrixDiagonal(Step_) = 0
             For j = 1 To 7
-                Reaction4(Step_, j) = 0
+                Matrix(Step_, j) = 0
             Next
         Next
         For Step_ = 1 To 5
-            Comp_from = CByte(Reaction(Step_, 1))
-            Comp_to = CByte(Reaction(Step_, 2))
-            ' Transfer is symmetric, so both off-diagonal entries get −D/Test. Each diagonal entry
-            ' is the sum of all transfers out plus V·Z·(degradation + advection), so each row
+            Comp_from = CByte(LinkCompartments(Step_, 1))
+            Comp_to = CByte(LinkCompartments(Step_, 2))
+            ' Transfer is symmetric, so both off-diagonal entries get −D/Resistance. Each diagonal
+            ' entry is the sum of all transfers out plus V·Z·(degradation + advection), so each row
             ' balances emission against losses.
-            Reaction4(Comp_from, Comp_to) = -Transport(Step_)
-            Reaction4(Comp_to, Comp_from) = -Transport(Step_)
+            Matrix(Comp_from, Comp_to) = -Transport(Step_)
+            Matrix(Comp_to, Comp_from) = -Transport(Step_)
         Next
-        For kek = 1 To 6
+        For k = 1 To 6
             For m = 1 To 6
-                MatrixDiagonal(kek) = MatrixDiagonal(kek) - Reaction4(kek, m)
+                MatrixDiagonal(k) = MatrixDiagonal(k) - Matrix(k, m)
             Next
             '----------- Achtung !!!
-            MatrixDiagonal(kek) = MatrixDiagonal(kek) + V(kek) * Z(kek) * (Test2(kek) + k_a(kek))
-            Reaction4(kek, kek) = MatrixDiagonal(kek)
+            MatrixDiagonal(k) = MatrixDiagonal(k) + V(k) * Z(k) * (DegradationRate(k) + k_a(k))
+            Matrix(k, k) = MatrixDiagonal(k)
         Next
-        For kek = 1 To 6
+        For k = 1 To 6
             For m = 1 To 6
-                Reaction3(kek, m) = Reaction4(kek, m)
+                UnsolvedMatrix(k, m) = Matrix(k, m)
             Next
         Next
         For rc = 0 To SubstVal.NumEmissionData - 1
-            Sum_nojober = 0
+            EmissionShareSum = 0
             For Step_ = 1 To 6
-                Sum_nojober += SubstVal.relEmission(rc, Step_)
+                EmissionShareSum += SubstVal.relEmission(rc, Step_)
             Next
             '----
-            If Sum_nojober > 0 Then
+            If EmissionShareSum > 0 Then
                 ' GaussJordan overwrites its argument, so the unsolved matrix is copied back from
-                ' Reaction3 for every emission row.
-                For kek = 1 To 6 '--- Reaction matrix 1
-                    For m = 1 To 6 '--- Reaction matrix 1
-                        Reaction4(kek, m) = Reaction3(kek, m)
+                ' UnsolvedMatrix for every emission row.
+                For k = 1 To 6
+                    For m = 1 To 6
+                        Matrix(k, m) = UnsolvedMatrix(k, m)
                     Next
                 Next
                 For m = 1 To 6
                     ' The right-hand side is the percentage share, not the absolute emission. The
                     ' system is linear, so this scales every fugacity alike and leaves the shares
                     ' and half-lives derived below unchanged.
-                    Reaction4(m, 7) = SubstVal.relEmission(rc, m) '--- reaction-files (7) modified by emissing compounds
+                    Matrix(m, 7) = SubstVal.relEmission(rc, m) '--- reaction-files (7) modified by emissing compounds
                 Next
-                Reaction4 = GaussJordan(Reaction4, 6)
+                Matrix = GaussJordan(Matrix, 6)
                 For m = 1 To 6 '--- get the solution of the equation
-                    Q_0(m) = Reaction4(m, 7)
+                    Q_0(m) = Matrix(m, 7)
                 Next
                 For m = 1 To 6
-                    Q_nojob(m) = Q_0(m) * (Z(m)) '--- Steady State --- Q_i per Zi
+                    Concentration(m) = Q_0(m) * (Z(m)) '--- Steady State --- Q_i per Zi
                 Next
                 DeltaZ(2) = 0
                 For m = 1 To 6
-                    DeltaZ_Vi_fi(2, m) = Q_nojob(m) * (V(m)) ' --- steady-state in every comp.
+                    DeltaZ_Vi_fi(2, m) = Concentration(m) * (V(m)) ' --- steady-state in every comp.
                     DeltaZ(2) = DeltaZ(2) + DeltaZ_Vi_fi(2, m)
                 Next
-                a = 0
-                Uptake = 0
+                TotalLoss = 0
+                DegradationLoss = 0
                 For m = 1 To 6
-                    K1(m) = (V(m) * Q_nojob(m) * (Test2(m) + k_a(m))) ' --- Transport in all comp.
-                    a = a + K1(m)
-                    K2(m) = (V(m) * Q_nojob(m) * (Test2(m)))
-                    Uptake = Uptake + K2(m)
+                    K1(m) = (V(m) * Concentration(m) * (DegradationRate(m) + k_a(m))) ' --- Transport in all comp.
+                    TotalLoss = TotalLoss + K1(m)
+                    K2(m) = (V(m) * Concentration(m) * (DegradationRate(m)))
+                    DegradationLoss = DegradationLoss + K2(m)
                 Next
                 ' Total loss rate over total amount gives an overall first-order rate per hour,
                 ' and RT(3) is the matching half-life in years. Example: 1E-4 per hour gives ln 2
                 ' / 1E-4 ≈ 6,931 hours ≈ 0.79 years. With a zero rate RT(3) keeps the previous
                 ' row's value, 0 on the first.
-                Global_Dt50_with_Source = (a) / DeltaZ(2)
-                If Global_Dt50_with_Source <> 0 Then RT(3) = (Math.Log(2)) / (Global_Dt50_with_Source) / 8760
+                GlobalLossRate = TotalLoss / DeltaZ(2)
+                If GlobalLossRate <> 0 Then RT(3) = (Math.Log(2)) / (GlobalLossRate) / 8760
                 ' This equals 1 / (1 − e^(−k·8760)) for one release per year. A one-year half-life
                 ' gives e^(−ln 2) = 0.5 and a factor of 2. A zero rate gives positive infinity.
-                PlateauFactorValue(rc) = 1 + Math.Exp(-Global_Dt50_with_Source * 8760) / (1 - Math.Exp(-Global_Dt50_with_Source * 8760))
+                PlateauFactorValue(rc) = 1 + Math.Exp(-GlobalLossRate * 8760) / (1 - Math.Exp(-GlobalLossRate * 8760))
                 GlobalDT50Value(rc) = RT(3)
-                ' Uptake holds degradation only, so this half-life leaves out advective outflow.
-                Global_Dt50_with_Source = (Uptake) / DeltaZ(2)
-                If Global_Dt50_with_Source <> 0 Then GlobalDT50Value_noTransport(rc) = (Math.Log(2)) / (Global_Dt50_with_Source) / 8760
+                ' DegradationLoss holds degradation only, so this half-life leaves out advective outflow.
+                GlobalLossRate = DegradationLoss / DeltaZ(2)
+                If GlobalLossRate <> 0 Then GlobalDT50Value_noTransport(rc) = (Math.Log(2)) / (GlobalLossRate) / 8760
 
                 For m = 1 To 6
-                    K1(m) = K1(m) * 100 / a
+                    K1(m) = K1(m) * 100 / TotalLoss
                     DeltaZ_Vi_fi(2, m) = DeltaZ_Vi_fi(2, m) * 100 / DeltaZ(2)
                 Next
                 For m = 1 To 6
                     SteadyState(rc, m) = DeltaZ_Vi_fi(2, m)
                 Next
-                a = 0
+                TotalLoss = 0
                 For m = 1 To 6
-                    K1(m) = (V(m) * Q_nojob(m) * (Test2(m) + k_a(m))) '--- Transport in all comp.
-                    a = a + K1(m)
+                    K1(m) = (V(m) * Concentration(m) * (DegradationRate(m) + k_a(m))) '--- Transport in all comp.
+                    TotalLoss = TotalLoss + K1(m)
                 Next
             End If
         Next
@@ -444,27 +438,27 @@ Public Class Study
             Q_0(m) = 0 ' --- Set Q_0 equal to 0 for calc. step_ = 0
         Next
         ReDim Back_up_PC(6), Back_up_PC_loss(6), Back_up_PC_loss_sum(6), Back_up_PC_degr(6), Back_up_PC_degr_sum(6), Back_up_PC_transport(6), Back_up_PC_transport_sum(6)
-        For Step_ = 0 To NumberOfEquations Step TimeFactor
-            For kek = 1 To 6 '--- Loop to make Subsystem
-                Sum_SO = 0
-                ' Sum_SO is the net transfer out of compartment kek. The j = kek term is always
-                ' zero, so the diagonal of Reaction3 plays no part here.
+        For Step_ = 0 To NumberOfSteps Step TimeFactor
+            For k = 1 To 6 '--- Loop to make Subsystem
+                TransferOut = 0
+                ' TransferOut is the net transfer out of compartment k. The j = k term is always
+                ' zero, so the diagonal of UnsolvedMatrix plays no part here.
                 For j = 1 To 6
-                    Sum_SO -= Reaction3(kek, j) * (Q_0(kek) - Q_0(j))
+                    TransferOut -= UnsolvedMatrix(k, j) * (Q_0(k) - Q_0(j))
                 Next
                 ' Explicit Euler step of one hour: change in fugacity = (emission − degradation
                 ' and outflow loss − net transfer out) / (V·Z). For a single compartment this
                 ' stays stable only while its rate constant is below 2 per hour.
-                Delta_P_mal_fi(kek) = TimeFactor / (V(kek) * (Z(kek))) * (Reaction1(Step_, kek) - (V(kek) * Z(kek) * Q_0(kek) * (Test2(kek) + k_a(kek))) - Sum_SO)
+                Delta_P_mal_fi(k) = TimeFactor / (V(k) * (Z(k))) * (HourlyEmission(Step_, k) - (V(k) * Z(k) * Q_0(k) * (DegradationRate(k) + k_a(k))) - TransferOut)
             Next
             '--- Building new state after time-step
             For m = 1 To 6
                 ' Losses are booked from the state before this step's update, so these sums must
                 ' stay ahead of the Q_0 update below. The _sum arrays are never reset, so loss,
                 ' degradation and export are cumulative from the start.
-                Back_up_PC_loss(m) = Back_up_PC_loss_sum(m) + V(m) * Z(m) * Q_0(m) * (Test2(m) + k_a(m))
+                Back_up_PC_loss(m) = Back_up_PC_loss_sum(m) + V(m) * Z(m) * Q_0(m) * (DegradationRate(m) + k_a(m))
                 Back_up_PC_loss_sum(m) = Back_up_PC_loss(m)
-                Back_up_PC_degr(m) = Back_up_PC_degr_sum(m) + V(m) * Z(m) * Q_0(m) * Test2(m)
+                Back_up_PC_degr(m) = Back_up_PC_degr_sum(m) + V(m) * Z(m) * Q_0(m) * DegradationRate(m)
                 Back_up_PC_degr_sum(m) = Back_up_PC_degr(m)
                 Back_up_PC_transport(m) = Back_up_PC_transport_sum(m) + V(m) * Z(m) * Q_0(m) * k_a(m)
                 Back_up_PC_transport_sum(m) = Back_up_PC_transport(m)
@@ -473,31 +467,31 @@ Public Class Study
             For m = 1 To 6
                 ' Emissions accumulate only since the last report row and are reset once it is
                 ' written.
-                Back_up_PC(m) = Back_up_PC(m) + Reaction1(Step_, m)
+                Back_up_PC(m) = Back_up_PC(m) + HourlyEmission(Step_, m)
             Next
             ' 876 hours is a tenth of a year, so a row is written every 0.1 years, starting at
             ' step 0. ObsTime 10 gives 87,600 steps and 101 rows.
             If Step_ Mod 876 = 0 Then
-                Result_Mass(TheCount, 0) = Step_ / 24 / 365
-                Result_Concentration(TheCount, 0) = Result_Mass(TheCount, 0)
-                Result_Emission(TheCount, 0) = Result_Mass(TheCount, 0)
-                Result_Disappearance(TheCount, 0) = Result_Mass(TheCount, 0)
-                Result_Degradation(TheCount, 0) = Result_Mass(TheCount, 0)
-                Result_Export(TheCount, 0) = Result_Mass(TheCount, 0)
+                Result_Mass(ResultRow, 0) = Step_ / 24 / 365
+                Result_Concentration(ResultRow, 0) = Result_Mass(ResultRow, 0)
+                Result_Emission(ResultRow, 0) = Result_Mass(ResultRow, 0)
+                Result_Disappearance(ResultRow, 0) = Result_Mass(ResultRow, 0)
+                Result_Degradation(ResultRow, 0) = Result_Mass(ResultRow, 0)
+                Result_Export(ResultRow, 0) = Result_Mass(ResultRow, 0)
                 For m = 1 To 6
-                    Result_Emission(TheCount, m) = Back_up_PC(m) * (SubstVal.MolarMass / 1000)
+                    Result_Emission(ResultRow, m) = Back_up_PC(m) * (SubstVal.MolarMass / 1000)
                     ' Fugacity × Z × V gives moles; × MolarMass/1000 turns it back into the mass
                     ' unit of the emission input.
-                    Result_Mass(TheCount, m) = Q_0(m) * (Z(m)) * (V(m)) * (SubstVal.MolarMass / 1000)
-                    Result_Concentration(TheCount, m) = (Q_0(m)) * (Z(m)) * (SubstVal.MolarMass / 1000)
-                    Result_Disappearance(TheCount, m) = Back_up_PC_loss(m) * (SubstVal.MolarMass / 1000)
-                    Result_Degradation(TheCount, m) = Back_up_PC_degr(m) * (SubstVal.MolarMass / 1000)
-                    Result_Export(TheCount, m) = Back_up_PC_transport(m) * (SubstVal.MolarMass / 1000)
+                    Result_Mass(ResultRow, m) = Q_0(m) * (Z(m)) * (V(m)) * (SubstVal.MolarMass / 1000)
+                    Result_Concentration(ResultRow, m) = (Q_0(m)) * (Z(m)) * (SubstVal.MolarMass / 1000)
+                    Result_Disappearance(ResultRow, m) = Back_up_PC_loss(m) * (SubstVal.MolarMass / 1000)
+                    Result_Degradation(ResultRow, m) = Back_up_PC_degr(m) * (SubstVal.MolarMass / 1000)
+                    Result_Export(ResultRow, m) = Back_up_PC_transport(m) * (SubstVal.MolarMass / 1000)
                     Back_up_PC(m) = 0
                 Next
-                TheCount = TheCount + 1
+                ResultRow = ResultRow + 1
             End If
-            EntriesResult = TheCount
+            EntriesResult = ResultRow
         Next
     End Sub
 
@@ -558,50 +552,49 @@ Public Class Study
     ''' </summary>
     Public Sub CalculateFullDistribution()
         ' ********************************************************************************************************
-        ' Purpose : Calculation of the pampering of a pollutant into all compartments of a regional scale model
+        ' Purpose : Calculation of the distribution of a pollutant into all compartments of a regional scale model
         '           system with special regard to soils and the food chain
         ' ********************************************************************************************************
         Dim CompartmentCountMax As Integer = 9
-        Dim ReactionCountMax As Integer = 9
+        Dim LinkCountMax As Integer = 9
 
         '****Local variables
-        Dim Reaction3(ReactionCountMax, 2) As Double
+        Dim LinkCompartments(LinkCountMax, 2) As Double
         Dim DeltaZ(2) As Double
         Dim DeltaZ_Vi_fi(2, CompartmentCountMax) As Double
-        Dim Global_Dt50_with_Source As Double
+        Dim GlobalLossRate As Double
         Dim RT(3) As Double
-        Dim Reaction4(ReactionCountMax, 2) As Double
-        Dim Reaction2(CompartmentCountMax, 10) As Double
-        Dim Reaction6(CompartmentCountMax, CompartmentCountMax) As Double
-        Dim a As Double
+        Dim TransferCoefficients(LinkCountMax, 2) As Double
+        Dim Matrix(CompartmentCountMax, 10) As Double
+        Dim UnsolvedMatrix(CompartmentCountMax, CompartmentCountMax) As Double
+        Dim TotalLoss As Double
         Dim Delta_P_mal_fi(CompartmentCountMax) As Double
-        Dim Uptake As Double
+        Dim DegradationLoss As Double
         Dim k_a(CompartmentCountMax) As Double
         Dim D(CompartmentCountMax) As Double
         Dim Comp_from, Comp_to As Byte
-        Dim Test As Double
-        Dim Step_, NumberOfEquations As Integer
-        Dim Sum_SO, TimeFactor As Double
+        Dim Resistance As Double
+        Dim Step_, NumberOfSteps As Integer
+        Dim TransferOut, TimeFactor As Double
         Dim randkreis, gesamtkreis As Double
-        Dim Reaction1(,) As Double
+        Dim HourlyEmission(,) As Double
         Dim Sludge As Double
-        Dim I, kek, m, rc, i1, i7, j As Integer
+        Dim I, k, m, rc, i1, i7, j As Integer
         '-----------------------------------------------------------------------
         For I = 1 To CompartmentCountMax
             k_a(I) = 0
         Next
 
-        Dim MatrixDiagonal(CompartmentCountMax), K1(CompartmentCountMax), K2(CompartmentCountMax), CompartmentK_Degr(CompartmentCountMax), Transport(CompartmentCountMax), Test2(CompartmentCountMax), Q_0(CompartmentCountMax), Q_nojob(CompartmentCountMax) As Double
+        Dim MatrixDiagonal(CompartmentCountMax), K1(CompartmentCountMax), K2(CompartmentCountMax), CompartmentDT50(CompartmentCountMax), Transport(CompartmentCountMax), DegradationRate(CompartmentCountMax), Q_0(CompartmentCountMax), Concentration(CompartmentCountMax) As Double
 
         '****Constants
         Dim R As Double = 8.314
         Dim u_weight As Double = 1.0
-        Dim Sum_nojober As Double = 0.0
-        Dim Full_Transport As Double = 0.0
+        Dim EmissionShareSum As Double = 0.0
 
         '** Read DatabaseData of Substance
         With SubstVal
-            CompartmentK_Degr = New Double() {0, .DT50air, .DT50water, .DT50soil, .DT50sed,
+            CompartmentDT50 = New Double() {0, .DT50air, .DT50water, .DT50soil, .DT50sed,
                 .DT50supssed, .DT50bioata, .DT50air, .DT50water, .DT50sed}
             If .LogKow <> -99 Then .Kow = 10 ^ (.LogKow)
             If .LogKaw <> -99 Then .Kaw = 10 ^ (.LogKaw)
@@ -655,50 +648,50 @@ Public Class Study
         '-----------------------------------------------------------------------
         '--- Transportpath-Rates kij (Time-1)
         '--- Transportdeltas
-        Reaction3(1, 1) = 1 : Reaction3(1, 2) = 2 ' kij
-        Reaction3(2, 1) = 1 : Reaction3(2, 2) = 3 ' kij
-        Reaction3(3, 1) = 2 : Reaction3(3, 2) = 4 ' kij
-        Reaction3(4, 1) = 2 : Reaction3(4, 2) = 5 ' kij
-        Reaction3(5, 1) = 2 : Reaction3(5, 2) = 6 ' kij
+        LinkCompartments(1, 1) = 1 : LinkCompartments(1, 2) = 2 ' kij
+        LinkCompartments(2, 1) = 1 : LinkCompartments(2, 2) = 3 ' kij
+        LinkCompartments(3, 1) = 2 : LinkCompartments(3, 2) = 4 ' kij
+        LinkCompartments(4, 1) = 2 : LinkCompartments(4, 2) = 5 ' kij
+        LinkCompartments(5, 1) = 2 : LinkCompartments(5, 2) = 6 ' kij
         ' Links 6 and 7 copy the air–water and water–sediment coefficients for the ring, and links
         ' 8 and 9 join regional air and water to the ring.
-        Reaction3(6, 1) = 7 : Reaction3(6, 2) = 8 ' kij
-        Reaction3(7, 1) = 8 : Reaction3(7, 2) = 9 ' kij
-        Reaction3(8, 1) = 1 : Reaction3(8, 2) = 7 ' kij
-        Reaction3(9, 1) = 2 : Reaction3(9, 2) = 8 ' kij
+        LinkCompartments(6, 1) = 7 : LinkCompartments(6, 2) = 8 ' kij
+        LinkCompartments(7, 1) = 8 : LinkCompartments(7, 2) = 9 ' kij
+        LinkCompartments(8, 1) = 1 : LinkCompartments(8, 2) = 7 ' kij
+        LinkCompartments(9, 1) = 2 : LinkCompartments(9, 2) = 8 ' kij
         '--- Deltas-Transport-Rates
-        Reaction4(1, 1) = 10 : Reaction4(1, 2) = 0.05
-        Reaction4(2, 1) = 2 : Reaction4(2, 2) = 0.01
-        Reaction4(3, 1) = 1 * 10 ^ -3 : Reaction4(3, 2) = 1 * 10 ^ -4
-        Reaction4(4, 1) = 1 * 10 ^ -3 : Reaction4(4, 2) = 1 * 10 ^ -4
-        Reaction4(5, 1) = 1 * 10 ^ -3 : Reaction4(5, 2) = 1 * 10 ^ -4
-        Reaction4(6, 1) = 10 : Reaction4(6, 2) = 0.05
-        Reaction4(7, 1) = 1 * 10 ^ -3 : Reaction4(7, 2) = 1 * 10 ^ -4
+        TransferCoefficients(1, 1) = 10 : TransferCoefficients(1, 2) = 0.05
+        TransferCoefficients(2, 1) = 2 : TransferCoefficients(2, 2) = 0.01
+        TransferCoefficients(3, 1) = 1 * 10 ^ -3 : TransferCoefficients(3, 2) = 1 * 10 ^ -4
+        TransferCoefficients(4, 1) = 1 * 10 ^ -3 : TransferCoefficients(4, 2) = 1 * 10 ^ -4
+        TransferCoefficients(5, 1) = 1 * 10 ^ -3 : TransferCoefficients(5, 2) = 1 * 10 ^ -4
+        TransferCoefficients(6, 1) = 10 : TransferCoefficients(6, 2) = 0.05
+        TransferCoefficients(7, 1) = 1 * 10 ^ -3 : TransferCoefficients(7, 2) = 1 * 10 ^ -4
 
-        ' The ring-side coefficient is scaled by V1/V7 (V2/V8). A zero residence time makes Test
-        ' infinite and the transfer 0.
-        Reaction4(8, 1) = k_a(1)
-        Reaction4(8, 2) = k_a(1) * V(1) / V(7)
-        Reaction4(9, 1) = k_a(2)
-        Reaction4(9, 2) = k_a(2) * V(2) / V(8)
+        ' The ring-side coefficient is scaled by V1/V7 (V2/V8). A zero residence time makes
+        ' Resistance infinite and the transfer 0.
+        TransferCoefficients(8, 1) = k_a(1)
+        TransferCoefficients(8, 2) = k_a(1) * V(1) / V(7)
+        TransferCoefficients(9, 1) = k_a(2)
+        TransferCoefficients(9, 2) = k_a(2) * V(2) / V(8)
         '-----------------------------------------------------------------------
 
         TimeFactor = 1
-        NumberOfEquations = CInt(SubstVal.ObsTime * 24 * 365)
-        Dim TheCount As Integer = 0
-        Dim Numbercolumn As Integer = 0
-        ReDim Reaction1(NumberOfEquations, CompartmentCountMax)
+        NumberOfSteps = CInt(SubstVal.ObsTime * 24 * 365)
+        Dim ResultRow As Integer = 0
+        Dim EmissionRow As Integer = 0
+        ReDim HourlyEmission(NumberOfSteps, CompartmentCountMax)
         For i1 = 0 To SubstVal.NumEmissionData - 1
             For i7 = 1 To 6
                 ' Converts to moles per hour in place, so a second call divides again.
                 SubstVal(i1, i7) = SubstVal(i1, i7) / 24 / 365 / (SubstVal.MolarMass / 1000)
             Next
         Next
-        For Step_ = 1 To NumberOfEquations Step TimeFactor
-            If Step_ / 24 / 365 > SubstVal(Numbercolumn + 1, 0) Then Numbercolumn = Numbercolumn + 1
+        For Step_ = 1 To NumberOfSteps Step TimeFactor
+            If Step_ / 24 / 365 > SubstVal(EmissionRow + 1, 0) Then EmissionRow = EmissionRow + 1
             For i1 = 1 To 6
                 ' Linear interpolation between the emission data columns
-                Reaction1(Step_, i1) = LINT(New Double(1) {SubstVal(Numbercolumn, 0), SubstVal(Numbercolumn + 1, 0)}, New Double(1) {SubstVal(Numbercolumn, i1), SubstVal(Numbercolumn + 1, i1)}, Step_ / 24 / 365)
+                HourlyEmission(Step_, i1) = LINT(New Double(1) {SubstVal(EmissionRow, 0), SubstVal(EmissionRow + 1, 0)}, New Double(1) {SubstVal(EmissionRow, i1), SubstVal(EmissionRow + 1, i1)}, Step_ / 24 / 365)
             Next
         Next
         '------------------------------------------------------------
@@ -720,34 +713,30 @@ Public Class Study
         '-----------------------------------------------------------------------
         Sludge = SludgeFraction()
         If SubstVal.UseSPT = True Then
-            For kek = 1 To NumberOfEquations
-                Reaction1(kek, 3) = Reaction1(kek, 3) + Reaction1(kek, 2) * EnvVal.ConnectionFraction / 100 * Sludge / 100
-                Reaction1(kek, 2) = Reaction1(kek, 2) - Reaction1(kek, 2) * EnvVal.ConnectionFraction / 100 * Sludge / 100
+            For k = 1 To NumberOfSteps
+                HourlyEmission(k, 3) = HourlyEmission(k, 3) + HourlyEmission(k, 2) * EnvVal.ConnectionFraction / 100 * Sludge / 100
+                HourlyEmission(k, 2) = HourlyEmission(k, 2) - HourlyEmission(k, 2) * EnvVal.ConnectionFraction / 100 * Sludge / 100
             Next
-            For kek = 0 To SubstVal.NumEmissionData - 1
-                SubstVal.relEmission(kek, 3) = SubstVal.relEmission(kek, 3) + SubstVal.relEmission(kek, 2) * EnvVal.ConnectionFraction / 100 * Sludge / 100
-                SubstVal.relEmission(kek, 2) = SubstVal.relEmission(kek, 2) - SubstVal.relEmission(kek, 2) * EnvVal.ConnectionFraction / 100 * Sludge / 100
+            For k = 0 To SubstVal.NumEmissionData - 1
+                SubstVal.relEmission(k, 3) = SubstVal.relEmission(k, 3) + SubstVal.relEmission(k, 2) * EnvVal.ConnectionFraction / 100 * Sludge / 100
+                SubstVal.relEmission(k, 2) = SubstVal.relEmission(k, 2) - SubstVal.relEmission(k, 2) * EnvVal.ConnectionFraction / 100 * Sludge / 100
 
-                SubstVal(kek, 3) = SubstVal(kek, 3) + SubstVal(kek, 2) * EnvVal.ConnectionFraction / 100 * Sludge / 100
-                SubstVal(kek, 2) = SubstVal(kek, 2) - SubstVal(kek, 2) * EnvVal.ConnectionFraction / 100 * Sludge / 100
+                SubstVal(k, 3) = SubstVal(k, 3) + SubstVal(k, 2) * EnvVal.ConnectionFraction / 100 * Sludge / 100
+                SubstVal(k, 2) = SubstVal(k, 2) - SubstVal(k, 2) * EnvVal.ConnectionFraction / 100 * Sludge / 100
             Next
         End If
-        For Step_ = 1 To ReactionCountMax '---substance- transfer- coefficients 1/Time
-            Comp_from = CByte(Reaction3(Step_, 1)) : Comp_to = CByte(Reaction3(Step_, 2))
-            Test = 1 / (Reaction4(Step_, 1) * Z(Comp_from)) + 1 / (Reaction4(Step_, 2) * Z(Comp_to))
-            Transport(Step_) = D(Step_) / Test
+        For Step_ = 1 To LinkCountMax '---substance- transfer- coefficients 1/Time
+            Comp_from = CByte(LinkCompartments(Step_, 1)) : Comp_to = CByte(LinkCompartments(Step_, 2))
+            Resistance = 1 / (TransferCoefficients(Step_, 1) * Z(Comp_from)) + 1 / (TransferCoefficients(Step_, 2) * Z(Comp_to))
+            Transport(Step_) = D(Step_) / Resistance
         Next
         '--- Degradaion
         For Step_ = 1 To CompartmentCountMax
-            If CompartmentK_Degr(Step_) <> 0 Then
-                Test2(Step_) = (Math.Log(2)) / (CompartmentK_Degr(Step_)) / 24
+            If CompartmentDT50(Step_) <> 0 Then
+                DegradationRate(Step_) = (Math.Log(2)) / (CompartmentDT50(Step_)) / 24
             Else
-                Test2(Step_) = 0
+                DegradationRate(Step_) = 0
             End If
-        Next
-        Full_Transport = 0
-        For Step_ = 1 To CompartmentCountMax
-            Full_Transport += Test2(Step_)
         Next
         For Step_ = 1 To CompartmentCountMax
             Q_0(Step_) = 0
@@ -756,79 +745,79 @@ Public Class Study
         '--- steady-state
         For Step_ = 1 To CompartmentCountMax
             MatrixDiagonal(Step_) = 0
-            For kek = 1 To CompartmentCountMax + 1
-                Reaction2(Step_, kek) = 0
+            For k = 1 To CompartmentCountMax + 1
+                Matrix(Step_, k) = 0
             Next
         Next
-        For Step_ = 1 To ReactionCountMax
-            Comp_from = CByte(Reaction3(Step_, 1)) : Comp_to = CByte(Reaction3(Step_, 2))
-            Reaction2(Comp_from, Comp_to) = -Transport(Step_)
-            Reaction2(Comp_to, Comp_from) = -Transport(Step_)
+        For Step_ = 1 To LinkCountMax
+            Comp_from = CByte(LinkCompartments(Step_, 1)) : Comp_to = CByte(LinkCompartments(Step_, 2))
+            Matrix(Comp_from, Comp_to) = -Transport(Step_)
+            Matrix(Comp_to, Comp_from) = -Transport(Step_)
         Next
-        For kek = 1 To CompartmentCountMax
-            For m = 1 To ReactionCountMax
-                MatrixDiagonal(kek) = MatrixDiagonal(kek) - Reaction2(kek, m)
+        For k = 1 To CompartmentCountMax
+            For m = 1 To LinkCountMax
+                MatrixDiagonal(k) = MatrixDiagonal(k) - Matrix(k, m)
             Next
             '----------- Achtung !!!
-            MatrixDiagonal(kek) = MatrixDiagonal(kek) + V(kek) * Z(kek) * Test2(kek)
-            Reaction2(kek, kek) = MatrixDiagonal(kek)
+            MatrixDiagonal(k) = MatrixDiagonal(k) + V(k) * Z(k) * DegradationRate(k)
+            Matrix(k, k) = MatrixDiagonal(k)
         Next
-        For kek = 1 To CompartmentCountMax
+        For k = 1 To CompartmentCountMax
             For m = 1 To CompartmentCountMax
-                Reaction6(kek, m) = Reaction2(kek, m)
+                UnsolvedMatrix(k, m) = Matrix(k, m)
             Next
         Next
         '---------------------------------------------------------------------------------
         For rc = 0 To SubstVal.NumEmissionData - 1
-            Sum_nojober = 0
+            EmissionShareSum = 0
             For m = 1 To 6
-                Sum_nojober += SubstVal.relEmission(rc, m)
+                EmissionShareSum += SubstVal.relEmission(rc, m)
             Next
-            If Sum_nojober > 0 Then
-                For kek = 1 To CompartmentCountMax
+            If EmissionShareSum > 0 Then
+                For k = 1 To CompartmentCountMax
                     For m = 1 To CompartmentCountMax
-                        Reaction2(kek, m) = Reaction6(kek, m)
+                        Matrix(k, m) = UnsolvedMatrix(k, m)
                     Next
                 Next
                 For m = 1 To 6
                     ' Only rows 1 to 6 are loaded with emission shares.
-                    Reaction2(m, 10) = SubstVal.relEmission(rc, m) '--- modified by emissing compounds
+                    Matrix(m, 10) = SubstVal.relEmission(rc, m) '--- modified by emissing compounds
                 Next
-                Reaction2 = GaussJordan(Reaction2, CompartmentCountMax)
+                Matrix = GaussJordan(Matrix, CompartmentCountMax)
                 '--- get the solution of the equation
                 For m = 1 To CompartmentCountMax
-                    Q_0(m) = Reaction2(m, CompartmentCountMax + 1)
+                    Q_0(m) = Matrix(m, CompartmentCountMax + 1)
                 Next
                 For m = 1 To CompartmentCountMax
                     ' Steady state - Q_i per Zi
-                    Q_nojob(m) = Q_0(m) * (Z(m))
+                    Concentration(m) = Q_0(m) * (Z(m))
                 Next
                 DeltaZ(2) = 0
                 For m = 1 To CompartmentCountMax
-                    DeltaZ_Vi_fi(2, m) = Q_nojob(m) * (V(m))
+                    DeltaZ_Vi_fi(2, m) = Concentration(m) * (V(m))
                     ' steady-state in every comp.
                     DeltaZ(2) = DeltaZ(2) + DeltaZ_Vi_fi(2, m)
                 Next
-                a = 0
-                Uptake = 0
+                TotalLoss = 0
+                DegradationLoss = 0
                 For m = 1 To CompartmentCountMax
                     ' K1 and K2 are the same sum here, so both half-lives come out equal.
-                    K1(m) = (V(m) * Q_nojob(m) * (Test2(m)))
-                    a = a + K1(m)
-                    K2(m) = (V(m) * Q_nojob(m) * (Test2(m)))
-                    Uptake = Uptake + K2(m)
+                    K1(m) = (V(m) * Concentration(m) * (DegradationRate(m)))
+                    TotalLoss = TotalLoss + K1(m)
+                    K2(m) = (V(m) * Concentration(m) * (DegradationRate(m)))
+                    DegradationLoss = DegradationLoss + K2(m)
                 Next
                 '------ Calculation of Dt50_global and internal relations
-                Global_Dt50_with_Source = a / DeltaZ(2)
-                If Global_Dt50_with_Source <> 0 Then RT(3) = (Math.Log(2)) / (Global_Dt50_with_Source) / 8760
-                PlateauFactorValue(rc) = 1 + Math.Exp(-Global_Dt50_with_Source * 8760) / (1 - Math.Exp(-Global_Dt50_with_Source * 8760))
+                GlobalLossRate = TotalLoss / DeltaZ(2)
+                If GlobalLossRate <> 0 Then RT(3) = (Math.Log(2)) / (GlobalLossRate) / 8760
+                PlateauFactorValue(rc) = 1 + Math.Exp(-GlobalLossRate * 8760) / (1 - Math.Exp(-GlobalLossRate * 8760))
                 GlobalDT50Value(rc) = RT(3)
                 '--- no transport
-                Global_Dt50_with_Source = Uptake / DeltaZ(2)
-                If Global_Dt50_with_Source <> 0 Then GlobalDT50Value_noTransport(rc) = (Math.Log(2)) / (Global_Dt50_with_Source) / 8760
+                GlobalLossRate = DegradationLoss / DeltaZ(2)
+                If GlobalLossRate <> 0 Then GlobalDT50Value_noTransport(rc) = (Math.Log(2)) / (GlobalLossRate) / 8760
                 '--- Percentage calculation into all compartments
                 For m = 1 To CompartmentCountMax
-                    K1(m) = K1(m) * 100 / a
+                    K1(m) = K1(m) * 100 / TotalLoss
                     DeltaZ_Vi_fi(2, m) = DeltaZ_Vi_fi(2, m) * 100 / DeltaZ(2)
                 Next
                 '--- write back the values
@@ -837,10 +826,10 @@ Public Class Study
                     SteadyState(rc, m) = DeltaZ_Vi_fi(2, m)
                 Next
                 '----------------------------------------------------------------------------------
-                a = 0
+                TotalLoss = 0
                 For m = 1 To CompartmentCountMax
-                    K1(m) = (V(m) * Q_nojob(m) * (Test2(m)))
-                    a = a + K1(m)
+                    K1(m) = (V(m) * Concentration(m) * (DegradationRate(m)))
+                    TotalLoss = TotalLoss + K1(m)
                 Next
             End If
         Next
@@ -850,13 +839,13 @@ Public Class Study
             Q_0(m) = 0
         Next
         '-------------------------------------------------------------------------------
-        For Step_ = 1 To NumberOfEquations Step TimeFactor
-            For kek = 1 To CompartmentCountMax '--- Loop to make Subsystem
-                Sum_SO = 0
+        For Step_ = 1 To NumberOfSteps Step TimeFactor
+            For k = 1 To CompartmentCountMax '--- Loop to make Subsystem
+                TransferOut = 0
                 For j = 1 To CompartmentCountMax
-                    Sum_SO -= Reaction6(kek, j) * (Q_0(kek) - Q_0(j))
+                    TransferOut -= UnsolvedMatrix(k, j) * (Q_0(k) - Q_0(j))
                 Next
-                Delta_P_mal_fi(kek) = TimeFactor / (V(kek) * (Z(kek))) * (Reaction1(Step_, kek) - (V(kek) * Z(kek) * Q_0(kek) * Test2(kek)) - Sum_SO)
+                Delta_P_mal_fi(k) = TimeFactor / (V(k) * (Z(k))) * (HourlyEmission(Step_, k) - (V(k) * Z(k) * Q_0(k) * DegradationRate(k)) - TransferOut)
             Next
             '--- Building new state after time-step
             For m = 1 To CompartmentCountMax
@@ -865,14 +854,14 @@ Public Class Study
             ' A row is written every 240 hours, or 10 days, storing only masses, for all nine
             ' compartments.
             If Step_ Mod 240 = 0 Then
-                Result_Mass(TheCount, 0) = Step_ / 24 / 365
+                Result_Mass(ResultRow, 0) = Step_ / 24 / 365
                 For m = 1 To CompartmentCountMax
-                    Result_Mass(TheCount, m) = Q_0(m) * (Z(m)) * (V(m)) * (SubstVal.MolarMass / 1000)
+                    Result_Mass(ResultRow, m) = Q_0(m) * (Z(m)) * (V(m)) * (SubstVal.MolarMass / 1000)
                 Next
-                TheCount = TheCount + 1
+                ResultRow = ResultRow + 1
             End If
 
-            EntriesResult = TheCount
+            EntriesResult = ResultRow
         Next
     End Sub
 
