@@ -606,9 +606,9 @@ Public Class MainForm
             .DT50air = EnvData((FindIndex("DT50air", SubDataParamNames, NumSubParam)))
             .DT50water = EnvData((FindIndex("DT50water", SubDataParamNames, NumSubParam)))
             .DT50sed = EnvData((FindIndex("DT50sed", SubDataParamNames, NumSubParam)))
-            .DT50supssed = EnvData((FindIndex("DT50susp", SubDataParamNames, NumSubParam)))
+            .DT50susp = EnvData((FindIndex("DT50susp", SubDataParamNames, NumSubParam)))
             .DT50soil = EnvData((FindIndex("DT50soil", SubDataParamNames, NumSubParam)))
-            .DT50bioata = EnvData((FindIndex("DT50biota", SubDataParamNames, NumSubParam)))
+            .DT50biota = EnvData((FindIndex("DT50biota", SubDataParamNames, NumSubParam)))
             ' The empty new-row placeholder is left out twice: NumEmissionData drops it, and
             ' RowCount - 2 is the last real row. Example: three data rows give RowCount 4, so
             ' ObsTime is ValueData(2, 0).
@@ -618,7 +618,7 @@ Public Class MainForm
         End With
 
         NewStudy.SubstanceData = substanceData
-        NewStudy.EvironmentalData = ScenData
+        NewStudy.EnvironmentalData = ScenData
 
 
         ' TestCheckBox is hidden and unchecked in the designer, so only code that sets it reaches

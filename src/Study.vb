@@ -20,8 +20,8 @@ Public Class Study
         Me.Name = "Study"
         StudyDate = Date.Today.ToString("dd/MM/yyyy")
     End Sub
-    Public Sub New(ByVal b As String)
-        Me.Name = b
+    Public Sub New(ByVal Name As String)
+        Me.Name = Name
         ' Unlike the parameterless constructor's fixed dd/MM/yyyy, this uses the current culture's
         ' default format.
         StudyDate = Date.Today.ToString()
@@ -30,8 +30,8 @@ Public Class Study
         Get
             Return NameValue
         End Get
-        Set(ByVal b As String)
-            NameValue = b
+        Set(ByVal value As String)
+            NameValue = value
         End Set
     End Property
     Public Property SubstanceData() As Substance
@@ -42,7 +42,7 @@ Public Class Study
             SubstVal = value
         End Set
     End Property
-    Public Property EvironmentalData() As Environment
+    Public Property EnvironmentalData() As Environment
         Get
             Return EnvVal
         End Get
@@ -213,7 +213,7 @@ Public Class Study
 
         With SubstVal
             CompartmentDT50 = New Double() {0, .DT50air,
-                .DT50water, .DT50soil, .DT50sed, .DT50supssed, .DT50bioata}
+                .DT50water, .DT50soil, .DT50sed, .DT50susp, .DT50biota}
             ' −99 marks a missing value. Kow and Kaw must be set before Henry, KOC and BCF are
             ' derived from them. Example: LogKow 3 gives Kow 1000, KOC 411 and BCF 48.
             If .LogKow <> -99 Then .Kow = 10 ^ (.LogKow)
@@ -595,7 +595,7 @@ Public Class Study
         '** Read DatabaseData of Substance
         With SubstVal
             CompartmentDT50 = New Double() {0, .DT50air, .DT50water, .DT50soil, .DT50sed,
-                .DT50supssed, .DT50bioata, .DT50air, .DT50water, .DT50sed}
+                .DT50susp, .DT50biota, .DT50air, .DT50water, .DT50sed}
             If .LogKow <> -99 Then .Kow = 10 ^ (.LogKow)
             If .LogKaw <> -99 Then .Kaw = 10 ^ (.LogKaw)
             If .Henry = -99 Then .Henry = .Kaw * R * EnvVal.Temperature

@@ -11,9 +11,9 @@ Public Class Substance
     Private DT50airValue As Double
     Private DT50waterValue As Double
     Private DT50sedValue As Double
-    Private DT50supssedValue As Double
+    Private DT50suspValue As Double
     Private DT50soilValue As Double
-    Private DT50bioataValue As Double
+    Private DT50biotaValue As Double
 #End Region
 
 #Region "Emission"
@@ -112,12 +112,12 @@ Public Class Substance
         End Set
     End Property
 
-    Property DT50bioata() As Double
+    Property DT50biota() As Double
         Get
-            Return DT50bioataValue
+            Return DT50biotaValue
         End Get
         Set(value As Double)
-            DT50bioataValue = value
+            DT50biotaValue = value
         End Set
     End Property
 
@@ -130,12 +130,12 @@ Public Class Substance
         End Set
     End Property
 
-    Property DT50supssed() As Double
+    Property DT50susp() As Double
         Get
-            Return DT50supssedValue
+            Return DT50suspValue
         End Get
         Set(value As Double)
-            DT50supssedValue = value
+            DT50suspValue = value
         End Set
     End Property
 
