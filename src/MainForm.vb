@@ -17,7 +17,6 @@ Public Class MainForm
     ''' </summary>
     Dim LocationCol(10) As String 'array with names of collumns for different locations in table Environment
 
-    Dim SPTData(8, 8) As Double
     ''' <summary>
     ''' LogHenry of each SPT row, at the same row index as SPTvalues.
     ''' </summary>
@@ -35,7 +34,7 @@ Public Class MainForm
     Private NumValues As Integer
     Private values(1000) As Double
 
-    Private Sub Form1_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub MainForm_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         dbsource = SourcePath 'determine path to model database
         Me.Text = StartForm.ApplicationTitle.Text 'set title bar name
         ' Grid columns must exist before the Read methods add rows, so the Design calls come
@@ -215,7 +214,6 @@ Public Class MainForm
             strMoleculeString = strMoleculeString & ", LogKow_" & i.ToString
         Next
 
-        dbcmd = New SQLiteCommand
         dbcon = New SQLiteConnection("Data Source=" & dbsource)
         tmpDataTable = New DataTable
 
@@ -223,7 +221,6 @@ Public Class MainForm
             MyAdapter = New SQLiteDataAdapter
             tmpDataTable.Clear()
             dbcon.Open()
-            strSQL = ""
             strSQL = "SELECT LogHenry" & strMoleculeString & " FROM SPT"
             dbcmd = New SQLiteCommand(strSQL, dbcon)
             MyAdapter.SelectCommand = dbcmd
@@ -250,7 +247,7 @@ Public Class MainForm
 
     End Sub
 
-    Sub InilitialzeEmissions()
+    Sub InitializeEmissions()
     End Sub
 
     Sub ReadEnvData()
@@ -261,7 +258,6 @@ Public Class MainForm
         Dim dataString As String
         Dim Counter As Integer
 
-        dbcmd = New SQLiteCommand
         dbcon = New SQLiteConnection("Data Source=" & dbsource)
         tmpDataTable = New DataTable
 
@@ -269,7 +265,6 @@ Public Class MainForm
             MyAdapter = New SQLiteDataAdapter
             tmpDataTable.Clear()
             dbcon.Open()
-            dataString = ""
             dataString = "SELECT Name, ColName FROM Environment_Locations"
             dbcmd = New SQLiteCommand(dataString, dbcon)
             MyAdapter.SelectCommand = dbcmd
@@ -302,7 +297,6 @@ Public Class MainForm
         Dim tmpDataTable As DataTable
         Dim dataString As String
 
-        dbcmd = New SQLiteCommand
         dbcon = New SQLiteConnection("Data Source=" & dbsource)
         tmpDataTable = New DataTable
 
@@ -310,7 +304,6 @@ Public Class MainForm
             MyAdapter = New SQLiteDataAdapter
             tmpDataTable.Clear()
             dbcon.Open()
-            dataString = ""
             dataString = "SELECT Name FROM Substances"
             dbcmd = New SQLiteCommand(dataString, dbcon)
             MyAdapter.SelectCommand = dbcmd
@@ -338,7 +331,6 @@ Public Class MainForm
             MyAdapter = New SQLiteDataAdapter
             tmpDataTable.Clear()
             dbcon.Open()
-            dataString = ""
             dataString = "SELECT Parameter, Unit, Value, ParamName FROM Substance_Properties"
             dbcmd = New SQLiteCommand(dataString, dbcon)
             MyAdapter.SelectCommand = dbcmd
@@ -365,12 +357,11 @@ Public Class MainForm
     End Sub
 
     Private Sub LocationComboBox_SelectedIndexChanged(sender As Object, e As EventArgs) Handles LocationComboBox.SelectedIndexChanged
-        Dim Location As String = CType(LocationCol(LocationComboBox.SelectedIndex), String)
+        Dim Location As String = LocationCol(LocationComboBox.SelectedIndex)
         Dim dbcon As SQLiteConnection
         Dim dbcmd As New SQLiteCommand
         Dim MyAdapter As SQLiteDataAdapter
         Dim tmpDataTable As DataTable
-        dbcmd = New SQLiteCommand
         dbcon = New SQLiteConnection("Data Source=" & dbsource)
         tmpDataTable = New DataTable
 
@@ -457,7 +448,7 @@ Public Class MainForm
         End With
     End Sub
 
-    Private Sub DataGridView1_CellContentClick(sender As Object, e As DataGridViewCellEventArgs) Handles SubDataGridView.CellContentClick
+    Private Sub SubDataGridView_CellContentClick(sender As Object, e As DataGridViewCellEventArgs) Handles SubDataGridView.CellContentClick
 
     End Sub
 
@@ -466,7 +457,6 @@ Public Class MainForm
     End Sub
 
     Private Sub SubstanceComboBox_SelectedIndexChanged(sender As Object, e As EventArgs) Handles SubstanceComboBox.SelectedIndexChanged
-        Dim SubData(20) As Double
         Dim Substance As String = CType(SubstanceComboBox.SelectedItem, String)
 
         Dim dbcon As SQLiteConnection
@@ -476,7 +466,6 @@ Public Class MainForm
 
 
         dbcon = New SQLiteConnection("Data Source=" & dbsource)
-        dbcmd = New SQLiteCommand
         tmpDataTable = New DataTable
 
         Try
