@@ -61,7 +61,7 @@ Module Module1
             For i As Integer = 0 To .ColumnCount - 1
 
                 If .Columns(i).Visible Then
-                    result &= .Columns(i).HeaderText.ToString + vbTab
+                    result &= .Columns(i).HeaderText + vbTab
                 End If
 
 
@@ -462,9 +462,7 @@ Module Module1
     ''' The result is negative when b is less than a.
     ''' </summary>
     Public Function Trapezoid(ByVal a As Double, ByVal b As Double, ByVal fa As Double, ByVal fb As Double) As Double
-        Dim integral As Double = 0
-        integral = 0.5 * (b - a) * (fa + fb)
-        Trapezoid = integral
+        Trapezoid = 0.5 * (b - a) * (fa + fb)
     End Function
 
     ''' <summary>

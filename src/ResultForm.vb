@@ -159,7 +159,7 @@ Public Class ResultForm
         ResultComboBox.SelectedIndex = 1 'Mass 
         LossComboBox.SelectedIndex = 1 'Disappearance
 
-        CreateMackaIIIDataGrid()
+        CreateMackayIIIDataGrid()
 
         If NewStudy.SubstanceData.UseSPT = True Then
 
@@ -175,7 +175,7 @@ Public Class ResultForm
     ''' per emission row with NewStudy(i) &gt; 0, with values from SteadyState shown to three
     ''' decimals.
     ''' </summary>
-    Sub CreateMackaIIIDataGrid()
+    Sub CreateMackayIIIDataGrid()
         With MackayIIIDataGridView
             .Columns.Add("spTime", "Time (a)")
             For i As Integer = 0 To 5
@@ -264,8 +264,8 @@ Public Class ResultForm
             .ChartAreas(0).AxisX.TitleFont = font
             .ChartAreas(0).AxisY.TitleFont = font
 
-            .ChartAreas(0).AxisX.LabelStyle.Font = New Font("Thahoma", 12, FontStyle.Regular)
-            .ChartAreas(0).AxisY.LabelStyle.Font = New Font("Thahoma", 12, FontStyle.Regular)
+            .ChartAreas(0).AxisX.LabelStyle.Font = New Font("Tahoma", 12, FontStyle.Regular)
+            .ChartAreas(0).AxisY.LabelStyle.Font = New Font("Tahoma", 12, FontStyle.Regular)
 
             For i As Integer = 0 To 5
                 .Series.Add(New System.Windows.Forms.DataVisualization.Charting.Series(CompartmentNames(i)))
@@ -342,8 +342,8 @@ Public Class ResultForm
             .ChartAreas(0).AxisX.TitleFont = font
             .ChartAreas(0).AxisY.TitleFont = font
 
-            .ChartAreas(0).AxisX.LabelStyle.Font = New Font("Thahoma", 12, FontStyle.Regular)
-            .ChartAreas(0).AxisY.LabelStyle.Font = New Font("Thahoma", 12, FontStyle.Regular)
+            .ChartAreas(0).AxisX.LabelStyle.Font = New Font("Tahoma", 12, FontStyle.Regular)
+            .ChartAreas(0).AxisY.LabelStyle.Font = New Font("Tahoma", 12, FontStyle.Regular)
 
             For i As Integer = 0 To 5
                 .Series.Add(New System.Windows.Forms.DataVisualization.Charting.Series(CompartmentNames(i)))
@@ -387,8 +387,8 @@ Public Class ResultForm
             .ChartAreas(0).AxisX.TitleFont = font
             .ChartAreas(0).AxisY.TitleFont = font
 
-            .ChartAreas(0).AxisX.LabelStyle.Font = New Font("Thahoma", 12, FontStyle.Regular)
-            .ChartAreas(0).AxisY.LabelStyle.Font = New Font("Thahoma", 12, FontStyle.Regular)
+            .ChartAreas(0).AxisX.LabelStyle.Font = New Font("Tahoma", 12, FontStyle.Regular)
+            .ChartAreas(0).AxisY.LabelStyle.Font = New Font("Tahoma", 12, FontStyle.Regular)
 
             For i As Integer = 0 To 5
                 .Series.Add(New System.Windows.Forms.DataVisualization.Charting.Series(CompartmentNames(i)))
@@ -486,8 +486,7 @@ Public Class ResultForm
     Private Sub SpeichernToolStripButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SpeichernToolStripButton.Click
 
         Dim saveFileDialog1 As New System.Windows.Forms.SaveFileDialog
-        Dim FilenameText As String = ""
-        FilenameText = MainForm.LocationComboBox.SelectedItem + "_" + Date.Today.ToString("yyyyMMdd") + "_" + MainForm.SubstanceComboBox.SelectedItem
+        Dim FilenameText As String = MainForm.LocationComboBox.SelectedItem + "_" + Date.Today.ToString("yyyyMMdd") + "_" + MainForm.SubstanceComboBox.SelectedItem
         ' Tab indices follow the order in which the tabs are added to ResultTabControl in the
         ' designer: 0 emission, 1 steady state pie, 2 result chart, 3 disappearance chart, 4
         ' report. The save, print and copy handlers use the same numbers, so reordering the tabs
@@ -604,8 +603,7 @@ Public Class ResultForm
         Dim filepath As String = ""
         dialog.SelectedPath = RememberMyLastPath
 
-        Dim FilenameText As String = ""
-        FilenameText = MainForm.LocationComboBox.SelectedItem + "_" + MainForm.SubstanceComboBox.SelectedItem + "_" + Date.Today.ToString("yyyyMMdd") + "_"
+        Dim FilenameText As String = MainForm.LocationComboBox.SelectedItem + "_" + MainForm.SubstanceComboBox.SelectedItem + "_" + Date.Today.ToString("yyyyMMdd") + "_"
 
         Dim SelectedIndex As Integer = 0
         Dim SelectedIndex2 As Integer = 0
@@ -714,11 +712,6 @@ Public Class ResultForm
              ByVal e As System.Drawing.Printing.PrintEventArgs) _
              Handles PrintDocument1.BeginPrint
         ' Initialise values used in printing.
-        Dim iCount As Integer
-
-        ' Split the string from the RichTextBox into lines.
-        Dim sArray() As String
-
         ' Transfer the lines to sData() and return the array size.
         'Print result report
         iArraySize = 0
@@ -750,7 +743,6 @@ Public Class ResultForm
             Dim iTopMargin As Single
             Dim iLeftMargin As Single
             Dim iYPos As Single
-            Dim iLinesPerPage As Single
 
             Dim fntPrintFont As Font
             Dim brPrintBrush As Brush
