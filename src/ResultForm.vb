@@ -776,7 +776,6 @@ Public Class ResultForm
         Else
             ' The chart branch prints a single page. The chart's image is drawn at the page origin
             ' at its own size.
-            Dim img As Bitmap
             Using stream = New System.IO.MemoryStream()
                 Select Case ResultTabControl.SelectedIndex
                     Case 0
@@ -790,12 +789,9 @@ Public Class ResultForm
                 End Select
 
                 Using bm As New System.Drawing.Bitmap(stream)
-                    img = New System.Drawing.Bitmap(bm)
+                    e.Graphics.DrawImage(bm, 0, 0)
                 End Using
             End Using
-
-            e.Graphics.DrawImage(img, 0, 0)
-            img.Dispose()
         End If
 
     End Sub
